@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' Drives the real Form1 as the program shows it, each test from a fresh working folder with a
 ''' "windows" subfolder, so every test begins inside a fresh trial.
