@@ -46,12 +46,12 @@ Public Class Form1
         Dim Tempdec14, Tempdec15 As Decimal   ' Maximum input amount, Truncation Division Factor
         Dim Tempdec16 As Decimal            'Truncation Test Factor
         Dim Tempdec17 As Decimal            'Truncation Field
-        Dim BalanceType As Decimal          ' Monthly Deposit
+        Dim MonthlyDepAmt As Decimal        ' Monthly Deposit
         Dim Tempdec18 As Decimal            ' Large Balance: Loop limit
 
 
         Tempdec10 = 0
-        BalanceType = 0.00@
+        MonthlyDepAmt = 0.00@
         Tempdec8 = 0
         Tempdec2 = 0
         Tempnum1 = 0
@@ -142,7 +142,7 @@ Public Class Form1
         '=========== Monthly Deposit is converted to decimals, Tests for valid input ===========
         Try
 
-            BalanceType = CType(MonthlyDep.Text, Decimal)
+            MonthlyDepAmt = CType(MonthlyDep.Text, Decimal)
         Catch X As Exception
             MessageBox.Show("Invalid Monthly Deposit, Please try again", "Input Problem")
             MonthlyDep.Text = " "
@@ -151,14 +151,14 @@ Public Class Form1
         End Try
         '=========== Starting amount/Monthly Deposit formatted as valid currency ===========
         StartingAmt.Text = Tempdec19.ToString("n2")
-        MonthlyDep.Text = BalanceType.ToString("n2")
+        MonthlyDep.Text = MonthlyDepAmt.ToString("n2")
 
         '================== working both starting amount and Monthly deposit variables
         Tempdec19 = CType(StartingAmt.Text, Decimal)
-        BalanceType = CType(MonthlyDep.Text, Decimal)
+        MonthlyDepAmt = CType(MonthlyDep.Text, Decimal)
         Tempdec2 = Tempdec19                            ' Initial input is Display Total Amount
 
-        Tempdec9 = Tempdec2 + BalanceType   'Starting Amount plus Monthly Deposit must not be zero
+        Tempdec9 = Tempdec2 + MonthlyDepAmt   'Starting Amount plus Monthly Deposit must not be zero
 
         ' Only the sum is tested, so a zero starting amount is allowed when there is a deposit,
         ' and the reverse.
@@ -169,7 +169,7 @@ Public Class Form1
             StartingAmt.Focus()
             Exit Sub
         End If
-        If Tempdec2 > Tempdec14 Or BalanceType > Tempdec14 Then
+        If Tempdec2 > Tempdec14 Or MonthlyDepAmt > Tempdec14 Then
             MessageBox.Show("Maximum Starting Amount or Monthly Deposit is 9.99 Trillion, Please try again", "Input Problem")
             StartingAmt.Text = " "
             MonthlyDep.Text = " "
@@ -177,7 +177,7 @@ Public Class Form1
             Exit Sub
         End If
         StartingAmt.Text = Tempdec2.ToString("n2")
-        MonthlyDep.Text = BalanceType.ToString("n2")
+        MonthlyDep.Text = MonthlyDepAmt.ToString("n2")
         '===================================================================
 
         Try
@@ -239,7 +239,7 @@ Public Class Form1
             Exit Sub
         End If
 
-        Tempdec2 = Tempdec2 + BalanceType
+        Tempdec2 = Tempdec2 + MonthlyDepAmt
         ' Both balances now include month one's deposit, made at the start of that month. Tempdec2
         ' keeps this sum as the base for percentage growth.
         Tempdec19 = Tempdec19 + Tempdec21
