@@ -24,7 +24,7 @@ Public Class Form1
     ''' Validation runs field by field. Each failure clears the offending field, focuses it and
     ''' exits before any result is posted.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalc.Click
+    Private Sub btnCalc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalc.Click
 
         '================ Declare input working variables =======================
 
@@ -755,7 +755,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub MoPrd_ketpress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MoPrd.KeyPress
+    Private Sub MoPrd_keypress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MoPrd.KeyPress
         'Allows only 0-9 and control characters
 
         If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then
